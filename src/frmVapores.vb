@@ -85,7 +85,7 @@ Public Class frmVapores
                 Me.lstData.Row = Me.lstData.FindRow(frm.Vapor.Nombre, 1, Me.lstData.Cols(colsGrillaTransporte.CGT_nombre.ToString).Index, True)
             End If
         End If
-        frm = Nothing
+        frm.Dispose()
     End Sub
 
     Private Sub AccionEditarRegistro()
@@ -101,7 +101,7 @@ Public Class frmVapores
                 Me.lstData.Row = Me.lstData.FindRow(frm.Vapor.Nombre, 1, Me.lstData.Cols(colsGrillaTransporte.CGT_nombre.ToString).Index, True)
             End If
         End If
-        frm = Nothing
+        frm.Dispose()
 
     End Sub
 

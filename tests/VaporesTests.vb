@@ -167,9 +167,10 @@ Public Class VaporesTests
         frm.Close()
         Dim otro As frmVapores = Abrir()
         Assert.Equal(New Rectangle(120, 90, 600, 400), otro.Bounds)
+        otro.Location = New Point(300, 200)
         otro.WindowState = FormWindowState.Maximized
         otro.Close()
-        Assert.Equal(New Size(600, 400), Global.ABMTransporte.My.MySettings.Default.ABMTransporteSize)
+        Assert.Equal(New Point(120, 90), Global.ABMTransporte.My.MySettings.Default.ABMTransportePoint)
     End Sub
 
 End Class

@@ -65,7 +65,7 @@ Public Class frmVapores
                 ' UserData holds the Codigo stored by CargarGrillaTransporte. The grid row is
                 ' removed only after the delete call succeeds, so a failed delete leaves the row
                 ' visible.
-                Sistema.Instancia.Transporte_EliminarTransporte(Convert.ToInt64(CType(Me.lstData.Rows(Me.lstData.Row), C1.Win.C1FlexGrid.RowCol).UserData))
+                Sistema.Instancia.Transporte_EliminarTransporte(Convert.ToInt64(Me.lstData.Rows(Me.lstData.Row).UserData))
                 Me.lstData.RemoveItem(Me.lstData.Row)
             Catch ex As Exception
                 MensajeError("Error al eliminar el registro: " & ex.Message)
@@ -93,7 +93,7 @@ Public Class frmVapores
             Return
         End If
         Dim frm As New frmEditVapor
-        frm.Vapor = Sistema.Instancia.Tranporte_ObtenerTransporte(Convert.ToInt64(CType(Me.lstData.Rows(Me.lstData.Row), C1.Win.C1FlexGrid.RowCol).UserData))
+        frm.Vapor = Sistema.Instancia.Tranporte_ObtenerTransporte(Convert.ToInt64(Me.lstData.Rows(Me.lstData.Row).UserData))
 
         If (frm.ShowDialog() <> Windows.Forms.DialogResult.Cancel) Then
             CargarGrillaTransporte("")
@@ -152,7 +152,7 @@ Public Class frmVapores
                     .AddItem("")
                     .Item(.Rows.Count - 1, colsGrillaTransporte.CGT_nombre.ToString) = Transporte.Nombre
                     .Item(.Rows.Count - 1, colsGrillaTransporte.CGT_linea.ToString) = Transporte.CadenaLineas()
-                    CType(.Rows(.Rows.Count - 1), C1.Win.C1FlexGrid.RowCol).UserData = Transporte.Codigo
+                    .Rows(.Rows.Count - 1).UserData = Transporte.Codigo
                 End With
             Next
 

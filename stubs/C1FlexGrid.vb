@@ -8,12 +8,7 @@ Namespace C1FlexGrid
         Row
     End Enum
 
-    Public MustInherit Class RowCol
-        Public MustOverride Property UserData As Object
-    End Class
-
     Public Class Row
-        Inherits RowCol
         Private ReadOnly _grid As DataGridView
         Private ReadOnly _index As Integer
 
@@ -22,7 +17,7 @@ Namespace C1FlexGrid
             _index = index
         End Sub
 
-        Public Overrides Property UserData As Object
+        Public Property UserData As Object
             Get
                 Return _grid.Rows(_index - 1).Tag
             End Get

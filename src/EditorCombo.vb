@@ -117,7 +117,7 @@ Public Class EditorCombo
     ' this prevents the combobox from beeping
     Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
         Select Case e.KeyChar
-            Case Chr(27), Chr(13), Chr(9)
+            Case Chr(27), ControlChars.Cr, ControlChars.Tab
                 e.Handled = True
                 Exit Sub
         End Select

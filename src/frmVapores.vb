@@ -132,7 +132,7 @@ Public Class frmVapores
     End Sub
 
     Private Sub txtBuscar_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBuscar.KeyPress
-        If (e.KeyChar = Convert.ToChar(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Dim filtroBusq As String = String.Empty
             ' Whitespace-only input becomes an empty filter. Any other text is passed untrimmed.
             If (Me.txtBuscar.Text.Trim() <> "") Then

@@ -26,7 +26,7 @@ Public Class frmVapores
         End Try
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVapores_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         HabilitarMenu()
         AsignoColumnasAGrilla()
         Me.txtBuscar.Select()
